@@ -1,0 +1,112 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs a test on its own STA thread, where the program's forms get new default instances, and
+''' answers the dialogs that the program opens there, one answer each, in order.
+''' </summary>
+Module Ui
+	' The texts of the message and input boxes answered, in order.
+	Public Seen As New List(Of String)
+	Private answers As New Queue(Of Object)
+	Private ReadOnly handled As New HashSet(Of Form)
+
+	Sub RunSta(body As Action)
+		Dim err As Exception = Nothing
+		Dim t As New Thread(Sub()
+								Try
+									Dim timer As New System.Windows.Forms.Timer With {.Interval = 100}
+									AddHandler timer.Tick, AddressOf Tick
+									timer.Start()
+									body()
+									timer.Dispose()
+								Catch ex As Exception
+									err = ex
+								End Try
+							End Sub)
+		t.SetApartmentState(ApartmentState.STA)
+		t.Start()
+		t.Join()
+		If err IsNot Nothing Then Throw New Exception(err.ToString())
+	End Sub
+
+	''' <summary>
+	''' A message box is answered by the text of a button. An input box takes the text to enter,
+	''' Nothing to cancel. A folder dialog takes the path, "" to cancel. Any other dialog takes an
+	''' Action(Of Form).
+	''' </summary>
+	Sub Answer(ParamArray texts() As Object)
+		answers = New Queue(Of Object)(texts)
+		Seen.Clear()
+	End Sub
+
+	''' <summary>
+	''' Starts the program's main window as the program does, with fresh settings and English.
+	''' </summary>
+	Function StartMain() As Main
+		' The test host runs from elsewhere; the program's files are copied beside the tests.
+		startPath = AppDomain.CurrentDomain.BaseDirectory
+		My.Settings.Reset()
+		My.Settings.u_ver = "http://127.0.0.1:9/"
+		Dim m As Main = My.Forms.Main
+		m.Show()
+		Application.DoEvents()
+		Return m
+	End Function
+
+	Function NewFolder() As String
+		Dim d As String = IO.Path.Combine(IO.Path.GetTempPath(), "webo-" & Guid.NewGuid().ToString("N"))
+		IO.Directory.CreateDirectory(d)
+		Return d
+	End Function
+
+	Sub Click(f As Form, text As String)
+		f.Controls.OfType(Of Button).First(Function(b) b.Text = text).PerformClick()
+	End Sub
+
+	Private Function Field(o As Object, name As String) As Object
+		Dim t As Type = o.GetType()
+		Do Until t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic) IsNot Nothing
+			t = t.BaseType
+		Loop
+		Return t.GetField(name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(o)
+	End Function
+
+	Private Sub Tick(sender As Object, e As EventArgs)
+		handled.RemoveWhere(Function(x) Not x.Visible)
+		Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.Modal AndAlso Not handled.Contains(x))
+		If f Is Nothing Then Exit Sub
+		handled.Add(f)
+		If answers.Count = 0 Then
+			Seen.Add("unexpected " & f.Text)
+			f.Close()
+			Exit Sub
+		End If
+		Dim a As Object = answers.Dequeue()
+		Select Case f.GetType().Name
+			Case "MessageBoxForm"
+				Seen.Add(Field(f, "msgbox_text"))
+				Click(f, a)
+			Case "DialogForm"
+				If a = "" Then
+					Click(f, "Cancel")
+				Else
+					Field(f, "owner").SelectedPath = a
+					Click(f, "OK")
+				End If
+			Case "Form"
+				Seen.Add(f.Controls.OfType(Of Label).First().Text)
+				If a Is Nothing Then
+					Click(f, "Cancel")
+				Else
+					f.Controls.OfType(Of TextBox).First().Text = a
+					Click(f, "OK")
+				End If
+			Case Else
+				DirectCast(a, Action(Of Form))(f)
+		End Select
+	End Sub
+
+End Module
