@@ -26,6 +26,7 @@ Module Ui
 									err = ex
 								End Try
 							End Sub)
+		t.CurrentCulture = New Globalization.CultureInfo("en-US")
 		t.SetApartmentState(ApartmentState.STA)
 		t.Start()
 		t.Join()
@@ -48,6 +49,7 @@ Module Ui
 	Function StartMain() As Main
 		' The test host runs from elsewhere; the program's files are copied beside the tests.
 		startPath = AppDomain.CurrentDomain.BaseDirectory
+		Answer()
 		My.Settings.Reset()
 		My.Settings.u_ver = "http://127.0.0.1:9/"
 		Dim m As Main = My.Forms.Main
@@ -56,10 +58,30 @@ Module Ui
 		Return m
 	End Function
 
-	Function NewFolder() As String
+	''' <summary>
+	''' A new folder holding the given files ("name:size") and folders ("name/").
+	''' </summary>
+	Function NewFolder(ParamArray items() As String) As String
 		Dim d As String = IO.Path.Combine(IO.Path.GetTempPath(), "webo-" & Guid.NewGuid().ToString("N"))
 		IO.Directory.CreateDirectory(d)
+		For Each item As String In items
+			If item.EndsWith("/") Then
+				IO.Directory.CreateDirectory(IO.Path.Combine(d, item))
+			Else
+				IO.File.WriteAllBytes(IO.Path.Combine(d, item.Split(":"c)(0)), New Byte(CInt(item.Split(":"c)(1)) - 1) {})
+			End If
+		Next
 		Return d
+	End Function
+
+	Sub AddTargets(m As Main, ParamArray paths() As String)
+		For Each p As String In paths
+			m.tlvTarget.Items.Add(p)
+		Next
+	End Sub
+
+	Function Targets(m As Main) As String()
+		Return m.tlvTarget.Items.Cast(Of ListViewItem).Select(Function(lvi) lvi.Text).ToArray()
 	End Function
 
 	Sub Click(f As Form, text As String)
