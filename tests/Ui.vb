@@ -28,8 +28,9 @@ Module Ui
 							End Sub)
 		t.CurrentCulture = New Globalization.CultureInfo("en-US")
 		t.SetApartmentState(ApartmentState.STA)
+		t.IsBackground = True
 		t.Start()
-		t.Join()
+		If Not t.Join(60000) Then Throw New TimeoutException("Dialogs seen: " & String.Join(" / ", Seen))
 		If err IsNot Nothing Then Throw New Exception(err.ToString())
 	End Sub
 
@@ -127,8 +128,10 @@ Module Ui
 					Click(f, "OK")
 				End If
 			Case Else
-				DirectCast(a, Action(Of Form))(f)
+				' Run after this tick, so that the dialogs it opens are answered too.
+				f.BeginInvoke(a, f)
 		End Select
+
 	End Sub
 
 End Module
