@@ -51,7 +51,13 @@ Module Ui
 		' The test host runs from elsewhere; the program's files are copied beside the tests.
 		startPath = AppDomain.CurrentDomain.BaseDirectory
 		Answer()
-		My.Settings.Reset()
+		' No settings saved, as at the first start (Mono's Reset keeps the saved ones).
+		For Each d As String In IO.Directory.GetDirectories(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData))
+			For Each s As String In IO.Directory.GetDirectories(d, "App.Tests_*")
+				IO.Directory.Delete(s, True)
+			Next
+		Next
+		My.Settings.Reload()
 		My.Settings.u_ver = "http://127.0.0.1:9/"
 		Dim m As Main = My.Forms.Main
 		m.Show()
