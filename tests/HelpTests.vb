@@ -57,6 +57,34 @@ Public Class HelpTests
 	End Sub
 
 	<Fact>
+	Sub BuyHandsTheOrderAddressToExplorer()
+		' An explorer of the test's own, first on PATH, writes what it was handed.
+		Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+		Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
+		IO.Directory.CreateDirectory(dir)
+		Try
+			IO.File.WriteAllText(IO.Path.Combine(dir, "explorer"), "#!/bin/sh" & vbLf & "printf '%s' ""$*"" > ""$0.tmp"" && mv ""$0.tmp"" ""$0.args""" & vbLf)
+			Diagnostics.Process.Start("chmod", "+x """ & IO.Path.Combine(dir, "explorer") & """").WaitForExit()
+			Environment.SetEnvironmentVariable("PATH", dir & IO.Path.PathSeparator & oldPath)
+			Dim order As String = Nothing
+			RunSta(Sub()
+					   Dim m As Main = StartMain()
+					   order = My.Settings.u_order
+					   m.tsmiBuy.PerformClick()
+				   End Sub)
+			Dim args As String = IO.Path.Combine(dir, "explorer.args")
+			Dim until As Date = Now.AddSeconds(10)
+			Do Until IO.File.Exists(args) OrElse Now > until
+				Threading.Thread.Sleep(100)
+			Loop
+			Assert.Equal(order, IO.File.ReadAllText(args))
+		Finally
+			Environment.SetEnvironmentVariable("PATH", oldPath)
+			IO.Directory.Delete(dir, True)
+		End Try
+	End Sub
+
+	<Fact>
 	Sub AboutShowsTheVersionAndTheTrialTexts()
 		RunSta(Sub()
 				   Dim m As Main = StartMain()
