@@ -59,9 +59,8 @@ Public Class HelpTests
 	<Fact>
 	Sub BuyHandsTheOrderAddressToExplorer()
 		' An explorer of the test's own, first on PATH, writes what it was handed.
-		Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+		Dim dir As String = NewFolder()
 		Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
-		IO.Directory.CreateDirectory(dir)
 		Try
 			IO.File.WriteAllText(IO.Path.Combine(dir, "explorer"), "#!/bin/sh" & vbLf & "printf '%s' ""$*"" > ""$0.tmp"" && mv ""$0.tmp"" ""$0.args""" & vbLf)
 			Diagnostics.Process.Start("chmod", "+x """ & IO.Path.Combine(dir, "explorer") & """").WaitForExit()
