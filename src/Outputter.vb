@@ -72,7 +72,7 @@ Public Class Outputter
 	End Sub
 
 	''' <summary>
-	''' CheckedChanged fires on both check and uncheck. So leaving Bytes or Smart enables precision
+	''' CheckedChanged fires on both check and uncheck. So leaving Bytes or Smart in Custom enables precision
 	''' again, and this one case covers both Standard and Custom.
 	''' </summary>
 	Private Sub rbStandard_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles rbStandard.CheckedChanged, rbBytes.CheckedChanged, rbSmart.CheckedChanged
@@ -90,14 +90,14 @@ Public Class Outputter
 				cbModified.Enabled = rbCustom.Checked
 				lUnit.Enabled = rbCustom.Checked
 				pUnit.Enabled = rbCustom.Checked
-				lPrecision.Enabled = rbCustom.Checked
-				nudPrecision.Enabled = rbCustom.Checked
+				lPrecision.Enabled = rbCustom.Checked AndAlso Not (rbBytes.Checked OrElse rbSmart.Checked)
+				nudPrecision.Enabled = rbCustom.Checked AndAlso Not (rbBytes.Checked OrElse rbSmart.Checked)
 			Case "rbBytes"
-				lPrecision.Enabled = Not rbBytes.Checked
-				nudPrecision.Enabled = Not rbBytes.Checked
+				lPrecision.Enabled = rbCustom.Checked AndAlso Not rbBytes.Checked
+				nudPrecision.Enabled = rbCustom.Checked AndAlso Not rbBytes.Checked
 			Case "rbSmart"
-				lPrecision.Enabled = Not rbSmart.Checked
-				nudPrecision.Enabled = Not rbSmart.Checked
+				lPrecision.Enabled = rbCustom.Checked AndAlso Not rbSmart.Checked
+				nudPrecision.Enabled = rbCustom.Checked AndAlso Not rbSmart.Checked
 		End Select
 	End Sub
 
@@ -155,6 +155,7 @@ Public Class Outputter
 				If r = 1 OrElse r = 6 Then
 					Me.tbFile.Text = ofg.FileName
 				End If
+				ofg.Dispose()
 		End Select
 	End Sub
 

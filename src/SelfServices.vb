@@ -333,7 +333,7 @@ Module SelfServices
 							' descending comparer yields 12.1, 12, 9. Longer paths come first, and
 							' among equal lengths the later input comes first. Note that v = 10
 							' builds "12.10", which equals 12.1 and is skipped.
-							Dim key As Double = lenstr.ToString & "." & v
+							Dim key As Double = Val(lenstr.ToString & "." & v)
 							If Not tempdic.ContainsKey(key) Then
 								tempdic.Add(key, init)
 								Exit For
@@ -513,12 +513,14 @@ Module SelfServices
 			
 			MsgBox(nosa("invalid_char"), MsgBoxStyle.Information)
 			tbPattern.Text = pat.Replace("\", "").Replace("/", "").Replace(":", "").Replace("?", "").Replace("""", "").Replace("|", "").Replace("<", "").Replace(">", "")
+			pat = tbPattern.Text
 		End If
 		
 		' Ten or more # are cut to nine because RenamePreview fills runs of at most nine.
 		If pat.Contains("##########") Then
 			MsgBox(nosa("sn_len"), MsgBoxStyle.Information)
 			tbPattern.Text = pat.Replace("##########", "#########")
+			pat = tbPattern.Text
 		End If
 		
 		If pat.Length > 0 Then
@@ -976,13 +978,10 @@ Module SelfServices
 					If fin IsNot Nothing Then fin.Attributes = fin.Attributes And Not IO.FileAttributes.Archive
 					If din IsNot Nothing Then din.Attributes = din.Attributes And Not IO.FileAttributes.Archive
 				End If
-				If .cbReadonly.Checked Then
-					If fin IsNot Nothing Then fin.Attributes = fin.Attributes Or IO.FileAttributes.ReadOnly
-					If din IsNot Nothing Then din.Attributes = din.Attributes Or IO.FileAttributes.ReadOnly
-				Else
-					If fin IsNot Nothing Then fin.Attributes = fin.Attributes And Not IO.FileAttributes.ReadOnly
-					If din IsNot Nothing Then din.Attributes = din.Attributes And Not IO.FileAttributes.ReadOnly
-				End If
+				' Read-only is cleared here and set again after the dates, because the times of a
+				' read-only file cannot be written.
+				If fin IsNot Nothing Then fin.Attributes = fin.Attributes And Not IO.FileAttributes.ReadOnly
+				If din IsNot Nothing Then din.Attributes = din.Attributes And Not IO.FileAttributes.ReadOnly
 				If .cbSys.Checked Then
 					If fin IsNot Nothing Then fin.Attributes = fin.Attributes Or IO.FileAttributes.System
 					If din IsNot Nothing Then din.Attributes = din.Attributes Or IO.FileAttributes.System
@@ -1004,6 +1003,10 @@ Module SelfServices
 						fin.LastWriteTime = New Date(.dtpDMD.Value.Year, .dtpDMD.Value.Month, .dtpDMD.Value.Day, .dtpDMT.Value.Hour, .dtpDMT.Value.Minute, .dtpDMT.Value.Second)
 					If din IsNot Nothing Then _
 						din.LastWriteTime = New Date(.dtpDMD.Value.Year, .dtpDMD.Value.Month, .dtpDMD.Value.Day, .dtpDMT.Value.Hour, .dtpDMT.Value.Minute, .dtpDMT.Value.Second)
+				End If
+				If .cbReadonly.Checked Then
+					If fin IsNot Nothing Then fin.Attributes = fin.Attributes Or IO.FileAttributes.ReadOnly
+					If din IsNot Nothing Then din.Attributes = din.Attributes Or IO.FileAttributes.ReadOnly
 				End If
 			Next
 			
