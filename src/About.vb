@@ -10,7 +10,7 @@ Public Class About
             On Error Resume Next
         End If
         If licenseType.Length > 0 Then
-            lLicensed.Text = Nosa("licensed_to")
+            lLicensed.Text = LangText("licensed_to")
             ' SG, PS and HM prefer the user name and fall back to the company when it is blank; TM
             ' and EP do the reverse. Any other type leaves lCUName unchanged.
             If InStrings(licenseType, {"SG", "PS", "HM"}) Then
@@ -25,8 +25,8 @@ Public Class About
             lCUName.ForeColor = Drawing.Color.FromArgb(0, 174, 29)
             lLicenseType.ForeColor = Drawing.Color.FromArgb(0, 174, 29)
         Else
-            lLicensed.Text = Nosa("trial_version")
-            lCUName.Text = Nosa("webo_trial")
+            lLicensed.Text = LangText("trial_version")
+            lCUName.Text = LangText("webo_trial")
             lCUName.ForeColor = Drawing.Color.FromArgb(243, 82, 37)
             lLicenseType.ForeColor = Drawing.Color.FromArgb(243, 82, 37)
         End If
@@ -82,12 +82,12 @@ Public Class About
         If Not startPath Like "*Debug" Then
             On Error Resume Next
         End If
-        Me.Text = Nosa("about") & "WinExt® Batch Operator"
-        lMember.Text = Nosa("twes")
-        lVer.Text = Nosa("version") & "2.0 (" & Nosa("build") & "012)"
-        lCopyright.Text = Nosa("copyright") & copyright & " ZaldaNor Software Limited. " & Nosa("rights")
-        tt.SetToolTip(pbCompLogo, Nosa("comp_home"))
-        tt.SetToolTip(pbProdLogo, Nosa("prod_home"))
+        Me.Text = LangText("about") & "WinExt® Batch Operator"
+        lMember.Text = LangText("twes")
+        lVer.Text = LangText("version") & "2.0 (" & LangText("build") & "012)"
+        lCopyright.Text = LangText("copyright") & copyright & " ZaldaNor Software Limited. " & LangText("rights")
+        tt.SetToolTip(pbCompLogo, LangText("comp_home"))
+        tt.SetToolTip(pbProdLogo, LangText("prod_home"))
         ' Right-aligns the logo with a 3 px gap; with the designer sizes, 636 - 132 - 3 = 501.
         pbCompLogo.Left = p.Width - pbCompLogo.Width - 3
     End Sub

@@ -24,9 +24,9 @@ Module Globals
 	''' </summary>
 	Sub LoadControlTexts(f As Form)
 		If Not startPath Like "*Debug" Then On Error Resume Next
-		f.Text = Nosa(f.AccessibleDescription)
+		f.Text = LangText(f.AccessibleDescription)
 		For Each ctl As Control In f.Controls
-			If ctl.AccessibleDescription IsNot Nothing Then ctl.Text = Nosa(ctl.AccessibleDescription)
+			If ctl.AccessibleDescription IsNot Nothing Then ctl.Text = LangText(ctl.AccessibleDescription)
 		Next
 	End Sub
 

@@ -40,16 +40,16 @@ Public Class Main
 		If Not startPath Like "*Debug" Then On Error Resume Next
 		' AccessibleDescription is the text key of each menu item, and the Tag of each column.
 		For Each tsmi As ToolStripMenuItem In ms.Items
-			tsmi.Text = Nosa(tsmi.AccessibleDescription)
+			tsmi.Text = LangText(tsmi.AccessibleDescription)
 			For Each item As ToolStripItem In tsmi.DropDownItems
-				item.Text = Nosa(item.AccessibleDescription)
+				item.Text = LangText(item.AccessibleDescription)
 			Next
 		Next
 		For Each ch As ColumnHeader In tlvSource.Columns
-			ch.Text = Nosa(ch.Tag)
+			ch.Text = LangText(ch.Tag)
 		Next
-		chPath.Text = Nosa(chPath.Tag)
-		lCurrentPath.Text = Nosa("curr_path") & lCurrentPath.Tag
+		chPath.Text = LangText(chPath.Tag)
+		lCurrentPath.Text = LangText("curr_path") & lCurrentPath.Tag
 	End Sub
 
 	Public Sub tv_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles tv.AfterSelect

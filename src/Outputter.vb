@@ -143,12 +143,12 @@ Public Class Outputter
 				End With
 			Case "bOK"
 				If Not OutputChecker() Then Exit Sub
-				WaitPrompt(Nosa("outputting"), Me, lProgress)
+				WaitPrompt(LangText("outputting"), Me, lProgress)
 				OutputResources()
 				AfterPrompt(Me, lProgress)
 			Case "bSel"
 				Dim ofg As New SaveFileDialog
-				ofg.Filter = Nosa("ams_filter")
+				ofg.Filter = LangText("ams_filter")
 				ofg.FileName = "WE_Output_" & Format(Now, "yyyyMMdd")
 				Dim r As Integer = ofg.ShowDialog
 				' 1 is DialogResult.OK and 6 is DialogResult.Yes.
@@ -161,21 +161,21 @@ Public Class Outputter
 
 	Private Sub LoadLangText()
 		If Not startPath Like "*Debug" Then On Error Resume Next
-		Me.Text = Nosa(Me.AccessibleDescription)
+		Me.Text = LangText(Me.AccessibleDescription)
 
 		For Each ctl As Control In Me.Controls
 			' AccessibleDescription is the text key and AccessibleName the tooltip key. Only two
 			' panel levels are walked.
-			If ctl.AccessibleDescription IsNot Nothing Then If ctl.AccessibleDescription.Length > 0 Then ctl.Text = Nosa(ctl.AccessibleDescription)
-			If ctl.AccessibleName IsNot Nothing Then If ctl.AccessibleName.Length > 0 Then tt.SetToolTip(ctl, Nosa(ctl.AccessibleName))
+			If ctl.AccessibleDescription IsNot Nothing Then If ctl.AccessibleDescription.Length > 0 Then ctl.Text = LangText(ctl.AccessibleDescription)
+			If ctl.AccessibleName IsNot Nothing Then If ctl.AccessibleName.Length > 0 Then tt.SetToolTip(ctl, LangText(ctl.AccessibleName))
 			If TypeOf ctl Is Panel Then
 				For Each pctl As Control In ctl.Controls
-					If pctl.AccessibleDescription IsNot Nothing Then If pctl.AccessibleDescription.Length > 0 Then pctl.Text = Nosa(pctl.AccessibleDescription)
-					If pctl.AccessibleName IsNot Nothing Then If pctl.AccessibleName.Length > 0 Then tt.SetToolTip(pctl, Nosa(pctl.AccessibleName))
+					If pctl.AccessibleDescription IsNot Nothing Then If pctl.AccessibleDescription.Length > 0 Then pctl.Text = LangText(pctl.AccessibleDescription)
+					If pctl.AccessibleName IsNot Nothing Then If pctl.AccessibleName.Length > 0 Then tt.SetToolTip(pctl, LangText(pctl.AccessibleName))
 					If TypeOf pctl Is Panel Then
 						For Each pctlin As Control In pctl.Controls
-							If pctlin.AccessibleDescription IsNot Nothing Then If pctlin.AccessibleDescription.Length > 0 Then pctlin.Text = Nosa(pctlin.AccessibleDescription)
-							If pctlin.AccessibleName IsNot Nothing Then If pctlin.AccessibleName.Length > 0 Then tt.SetToolTip(pctlin, Nosa(pctlin.AccessibleName))
+							If pctlin.AccessibleDescription IsNot Nothing Then If pctlin.AccessibleDescription.Length > 0 Then pctlin.Text = LangText(pctlin.AccessibleDescription)
+							If pctlin.AccessibleName IsNot Nothing Then If pctlin.AccessibleName.Length > 0 Then tt.SetToolTip(pctlin, LangText(pctlin.AccessibleName))
 						Next
 					End If
 				Next

@@ -4,11 +4,11 @@ Public Class Renamer
 		If Not startPath Like "*Debug" Then On Error Resume Next
 		InitializeComponent()
 		LoadControlTexts(Me)
-		chOld.Text = Nosa(chOld.Tag)
-		chNew.Text = Nosa(chNew.Tag)
+		chOld.Text = LangText(chOld.Tag)
+		chNew.Text = LangText(chNew.Tag)
 		' In the order GetCaseCodeByIndex reads.
 		For i As Integer = 0 To 7
-			cbCase.Items.Add(Nosa("case" & i))
+			cbCase.Items.Add(LangText("case" & i))
 		Next
 		cbCase.SelectedIndex = 0
 

@@ -4,7 +4,7 @@ Imports TSSFL.UIControl
 
 Module SelfServices
 	
-	Function Nosa(entry As String) As String
+	Function LangText(entry As String) As String
 		' Errors are raised only when the program runs from a path ending in "Debug". Everywhere
 		' else they are skipped silently, and the same pattern opens most routines below.
 		If Not startPath Like "*Debug" Then
@@ -81,7 +81,7 @@ Module SelfServices
 	Sub CheckLatestVer(Optional ByVal bground As Boolean=False)
 		Dim latestVer As String = String.Empty
 		Dim client As New WebClient
-		Dim canNotMsg As String = nosa("cannot_connect") & vbCrLf & vbCrLf & nosa("set_proxy")
+		Dim canNotMsg As String = LangText("cannot_connect") & vbCrLf & vbCrLf & LangText("set_proxy")
 		
 		' A background check stays silent on failure and only shows the news label when a newer
 		' version exists.
@@ -97,10 +97,10 @@ Module SelfServices
 			If latestVer.Length > 2 AndAlso latestVer.Length < 10 Then
 				If Not latestVer = "2.0" Then
 					If bground Then
-						Main.lNews.Text = Nosa("new_ver") & "v" & latestVer
+						Main.lNews.Text = LangText("new_ver") & "v" & latestVer
 						Main.lNews.Visible = True
 					Else
-						If MsgBox(Nosa("new_ver_found"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Ok Then
+						If MsgBox(LangText("new_ver_found"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.Ok Then
 							OpenRes(My.Settings.u_updates)
 							OpenRes(My.Settings.u_installer)
 							Application.Exit()
@@ -108,7 +108,7 @@ Module SelfServices
 					End If
 				Else
 					If bground = False Then
-						MsgBox(nosa("no_new_ver"), MsgBoxStyle.Information)
+						MsgBox(LangText("no_new_ver"), MsgBoxStyle.Information)
 					End If
 				End If
 			Else
@@ -148,19 +148,19 @@ Module SelfServices
 		
 		Select Case licenseType
 			Case "SG"	' Single License
-				licString = Nosa("single_license")
+				licString = LangText("single_license")
 			Case "PS"	' Personal License
-				licString = Nosa("personal_license")
+				licString = LangText("personal_license")
 			Case "HM"	' Home Office License
-				licString = Nosa("home_license")
+				licString = LangText("home_license")
 			Case "TM"	' Team License
 				' XXXX is replaced by the seat count with thousands grouping, for example 1500
 				' becomes "1,500" in an English culture.
-				licString = Nosa("team_license_cust").Replace("XXXX", Format(CInt(licensedPCs), "#,0"))
+				licString = LangText("team_license_cust").Replace("XXXX", Format(CInt(licensedPCs), "#,0"))
 			Case "EP"	' Enterprise License
-				licString = Nosa("enter_license_cust").Replace("XXXX", Format(CInt(licensedPCs), "#,0"))
+				licString = LangText("enter_license_cust").Replace("XXXX", Format(CInt(licensedPCs), "#,0"))
 			Case Else	' Trial
-				licString = Nosa("trial_version")
+				licString = LangText("trial_version")
 		End Select
 		
 		If inter.Name = "Main" Then
@@ -192,9 +192,9 @@ Module SelfServices
 			Case Is >= 1024L
 				sizeString = Format(originalSize / 1024, "#,0") & " KB"
 			Case Is = 1L
-				sizeString = Format(originalSize, "#,0") & Nosa("byte")
+				sizeString = Format(originalSize, "#,0") & LangText("byte")
 			Case Else
-				sizeString = Format(originalSize, "#,0") & Nosa("bytes")
+				sizeString = Format(originalSize, "#,0") & LangText("bytes")
 		End Select
 		
 		Return sizeString
@@ -238,7 +238,7 @@ Module SelfServices
 		Next
 		
 		If romdir.Length > 0 Then
-			MsgBox(nosa("rom") & vbCrLf & romdir, MsgBoxStyle.Exclamation)
+			MsgBox(LangText("rom") & vbCrLf & romdir, MsgBoxStyle.Exclamation)
 			Return True
 		End If
 		
@@ -259,7 +259,7 @@ Module SelfServices
 			Exit Sub
 		End If
 		
-		Main.lCurrentPath.Text = nosa("curr_path") & path
+		Main.lCurrentPath.Text = LangText("curr_path") & path
 		Main.lCurrentPath.Tag = path
 		
 		Dim item As ListViewItem
@@ -375,13 +375,13 @@ Module SelfServices
 		Do
 			' Cancel or a blank entry returns an empty string. A name containing "|" or ":" asks
 			' again.
-			tempName = InputBox(Nosa("input_tmp_name"), , defaultName).Trim
+			tempName = InputBox(LangText("input_tmp_name"), , defaultName).Trim
 			
 			If tempName.Length >= 1 Then
 				If tempName.Contains("|") Then
-					MsgBox(Nosa("tmp_name"), MsgBoxStyle.Information)
+					MsgBox(LangText("tmp_name"), MsgBoxStyle.Information)
 				Else If tempName.Contains(":") Then
-					MsgBox(Nosa("tmp_name1"), MsgBoxStyle.Information)
+					MsgBox(LangText("tmp_name1"), MsgBoxStyle.Information)
 				Else
 					' In rename mode, keeping the current name (ignoring case) returns an empty
 					' string, which means nothing changes.
@@ -389,7 +389,7 @@ Module SelfServices
 						tempName = ""
 						Exit Do
 					Else If Renamer.cbTemplates.FindStringExact(tempName) > -1 Then
-						MsgBox(Nosa("temp_exist"), MsgBoxStyle.Information)
+						MsgBox(LangText("temp_exist"), MsgBoxStyle.Information)
 					Else
 						Exit Do
 					End If
@@ -511,14 +511,14 @@ Module SelfServices
 			pat.Contains("<") OrElse _
 			pat.Contains(">") Then
 			
-			MsgBox(nosa("invalid_char"), MsgBoxStyle.Information)
+			MsgBox(LangText("invalid_char"), MsgBoxStyle.Information)
 			tbPattern.Text = pat.Replace("\", "").Replace("/", "").Replace(":", "").Replace("?", "").Replace("""", "").Replace("|", "").Replace("<", "").Replace(">", "")
 			pat = tbPattern.Text
 		End If
 		
 		' Ten or more # are cut to nine because RenamePreview fills runs of at most nine.
 		If pat.Contains("##########") Then
-			MsgBox(nosa("sn_len"), MsgBoxStyle.Information)
+			MsgBox(LangText("sn_len"), MsgBoxStyle.Information)
 			tbPattern.Text = pat.Replace("##########", "#########")
 			pat = tbPattern.Text
 		End If
@@ -526,7 +526,7 @@ Module SelfServices
 		If pat.Length > 0 Then
 			' A leading dot is removed so the pattern does not describe only an extension.
 			If pat.Substring(0, 1) = "." Then
-				MsgBox(nosa("only_extension"), MsgBoxStyle.Information)
+				MsgBox(LangText("only_extension"), MsgBoxStyle.Information)
 				tbPattern.Text = pat.Substring(1)
 			End If
 		End If
@@ -543,9 +543,9 @@ Module SelfServices
 		
 		With Outputter
 			If .tbFile.Text.Length < 1 Then
-				MsgBox(Nosa("output_file"), MsgBoxStyle.Information)
+				MsgBox(LangText("output_file"), MsgBoxStyle.Information)
 			Else If Not FileIO.FileSystem.DirectoryExists(IO.Path.GetDirectoryName(.tbFile.Text)) Then
-				MsgBox(Nosa("path_no_exist1") & vbCrLf & IO.Path.GetDirectoryName(.tbFile.Text), MsgBoxStyle.Information)
+				MsgBox(LangText("path_no_exist1") & vbCrLf & IO.Path.GetDirectoryName(.tbFile.Text), MsgBoxStyle.Information)
 			Else
 				If .rbCustom.Checked Then
 					If .cbName.Checked = False AndAlso _
@@ -555,7 +555,7 @@ Module SelfServices
 						.cbType.Checked = False AndAlso _
 						.cbCreated.Checked = False AndAlso _
 						.cbModified.Checked = False Then
-						MsgBox(Nosa("sel_property"), MsgBoxStyle.Information)
+						MsgBox(LangText("sel_property"), MsgBoxStyle.Information)
 					Else
 						Return True
 					End If
@@ -589,7 +589,7 @@ Module SelfServices
 			If FileIO.FileSystem.FileExists(fPath) Then
 				Dim f1 As New IO.FileInfo(fPath)
 				Dim f2 As String = f1.DirectoryName & "\new-copy-" & f1.Name
-				MsgBox(Nosa("in_use3") & vbCrLf & f2, MsgBoxStyle.Information)
+				MsgBox(LangText("in_use3") & vbCrLf & f2, MsgBoxStyle.Information)
 				fPath = f2
 			End If
 			
@@ -599,7 +599,7 @@ Module SelfServices
 				xlApp = CreateObject("Excel.Application")
 				
 				If xlApp Is Nothing Then
-					MsgBox(Nosa("excel"), MsgBoxStyle.Exclamation)
+					MsgBox(LangText("excel"), MsgBoxStyle.Exclamation)
 					Exit Sub
 				End If
 				
@@ -624,31 +624,31 @@ Module SelfServices
 						' below so the columns line up.
 						lineCnt = 1
 						If .cbName.Checked Then
-							xlSheet.Cells(1, lineCnt) = Nosa("name")
+							xlSheet.Cells(1, lineCnt) = LangText("name")
 							lineCnt += 1
 						End If
 						If .cbPath.Checked Then
-							xlSheet.Cells(1, lineCnt) = Nosa("path")
+							xlSheet.Cells(1, lineCnt) = LangText("path")
 							lineCnt += 1
 						End If
 						If .cbFPath.Checked Then
-							xlSheet.Cells(1, lineCnt) = Nosa("fullpath")
+							xlSheet.Cells(1, lineCnt) = LangText("fullpath")
 							lineCnt += 1
 						End If
 						If .cbSize.Checked Then
-							xlSheet.Cells(1, lineCnt) = Nosa("size")
+							xlSheet.Cells(1, lineCnt) = LangText("size")
 							lineCnt += 1
 						End If
 						If .cbType.Checked Then
-							xlSheet.Cells(1, lineCnt) = Nosa("type")
+							xlSheet.Cells(1, lineCnt) = LangText("type")
 							lineCnt += 1
 						End If
 						If .cbCreated.Checked Then
-							xlSheet.Cells(1, lineCnt) = Nosa("crea_date")
+							xlSheet.Cells(1, lineCnt) = LangText("crea_date")
 							lineCnt += 1
 						End If
 						If .cbModified.Checked Then
-							xlSheet.Cells(1, lineCnt) = Nosa("modi_date")
+							xlSheet.Cells(1, lineCnt) = LangText("modi_date")
 						End If
 					End If
 					
@@ -693,13 +693,13 @@ Module SelfServices
 								fSize = 0
 							End If
 							If .cbType.Checked Then
-								fType = Nosa("lost_res")
+								fType = LangText("lost_res")
 							End If
 							If .cbCreated.Checked Then
-								fCrea = Nosa("lost_res")
+								fCrea = LangText("lost_res")
 							End If
 							If .cbModified.Checked Then
-								fModi = Nosa("lost_res")
+								fModi = LangText("lost_res")
 							End If
 						End If
 						
@@ -787,7 +787,7 @@ Module SelfServices
 						' Cancel also returns an empty string, so the prompt repeats until some
 						' separator is entered. "{Tab}" in any case stands for a tab.
 						Do Until outputSeparator.Length > 0
-							outputSeparator = InputBox(Nosa("separator_common"), , "{Tab}")
+							outputSeparator = InputBox(LangText("separator_common"), , "{Tab}")
 						Loop
 						
 						If outputSeparator.ToLower = "{tab}" Then
@@ -798,25 +798,25 @@ Module SelfServices
 					If .cbHeader.Checked Then
 						If .cbName.Checked Then
 							' With a comma separator every field is wrapped in double quotes.
-							s = s & IIf(outputSeparator = ",", """" & Nosa("name") & """", Nosa("name")) & outputSeparator
+							s = s & IIf(outputSeparator = ",", """" & LangText("name") & """", LangText("name")) & outputSeparator
 						End If
 						If .cbPath.Checked Then
-							s = s & IIf(outputSeparator = ",", """" & Nosa("path") & """", Nosa("path")) & outputSeparator
+							s = s & IIf(outputSeparator = ",", """" & LangText("path") & """", LangText("path")) & outputSeparator
 						End If
 						If .cbFPath.Checked Then
-							s = s & IIf(outputSeparator = ",", """" & Nosa("fullpath") & """", Nosa("fullpath")) & outputSeparator
+							s = s & IIf(outputSeparator = ",", """" & LangText("fullpath") & """", LangText("fullpath")) & outputSeparator
 						End If
 						If .cbSize.Checked Then
-							s = s & IIf(outputSeparator = ",", """" & Nosa("size") & """", Nosa("size")) & outputSeparator
+							s = s & IIf(outputSeparator = ",", """" & LangText("size") & """", LangText("size")) & outputSeparator
 						End If
 						If .cbType.Checked Then
-							s = s & IIf(outputSeparator = ",", """" & Nosa("type") & """", Nosa("type")) & outputSeparator
+							s = s & IIf(outputSeparator = ",", """" & LangText("type") & """", LangText("type")) & outputSeparator
 						End If
 						If .cbCreated.Checked Then
-							s = s & IIf(outputSeparator = ",", """" & Nosa("crea_date") & """", Nosa("crea_date")) & outputSeparator
+							s = s & IIf(outputSeparator = ",", """" & LangText("crea_date") & """", LangText("crea_date")) & outputSeparator
 						End If
 						If .cbModified.Checked Then
-							s = s & IIf(outputSeparator = ",", """" & Nosa("modi_date") & """", Nosa("modi_date")) & outputSeparator
+							s = s & IIf(outputSeparator = ",", """" & LangText("modi_date") & """", LangText("modi_date")) & outputSeparator
 						End If
 						' Removes the separator left after the last field. OutputChecker
 						' guarantees that at least one field was written.
@@ -859,13 +859,13 @@ Module SelfServices
 								fSize = 0
 							End If
 							If .cbType.Checked Then
-								fType = Nosa("lost_res")
+								fType = LangText("lost_res")
 							End If
 							If .cbCreated.Checked Then
-								fCrea = Nosa("lost_res")
+								fCrea = LangText("lost_res")
 							End If
 							If .cbModified.Checked Then
-								fModi = Nosa("lost_res")
+								fModi = LangText("lost_res")
 							End If
 						End If
 						
@@ -902,7 +902,7 @@ Module SelfServices
 			
 			' OkCancel Or AbortRetryIgnore is 1 Or 2 = 3, the YesNoCancel style, so Yes is a
 			' possible answer here.
-			If MsgBox(Nosa("view_res"), MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
+			If MsgBox(LangText("view_res"), MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
 				TFile.ExecFileFolder(fPath)
 			End If
 		End With
@@ -924,9 +924,9 @@ Module SelfServices
 					' precision control sets the number of optional decimals: with 2, 1,572,864
 					' bytes in MB gives "1.5 MB".
 					If size > 1L Then
-						sizeString = Format(size, "#,0") & Nosa("bytes")
+						sizeString = Format(size, "#,0") & LangText("bytes")
 					Else
-						sizeString = Format(size, "#,0") & Nosa("byte")
+						sizeString = Format(size, "#,0") & LangText("byte")
 					End If
 				Case .rbKB.Checked
 					sizeString = Format(size / 1024, "#,0." & StrDup(Convert.ToInt32(.nudPrecision.Value), "#")) & " KB"
@@ -1011,7 +1011,7 @@ Module SelfServices
 			Next
 			
 			Main.tv_AfterSelect(Main, New TreeViewEventArgs(Main.tv.SelectedNode))
-			MsgBox(Nosa("cp_succ"), MsgBoxStyle.Information)
+			MsgBox(LangText("cp_succ"), MsgBoxStyle.Information)
 		End With
 	End Sub
 	
@@ -1023,8 +1023,8 @@ Module SelfServices
 			
 			' AndAlso binds tighter than OrElse, so only the prompt matching the permanently flag
 			' is shown. Any answer but Yes leaves without touching a file.
-			If permanently AndAlso MsgBox(Nosa("del_res"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) <> MsgBoxResult.Yes _
-				OrElse Not permanently AndAlso MsgBox(Nosa("rb_res"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) <> MsgBoxResult.Yes Then
+			If permanently AndAlso MsgBox(LangText("del_res"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) <> MsgBoxResult.Yes _
+				OrElse Not permanently AndAlso MsgBox(LangText("rb_res"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) <> MsgBoxResult.Yes Then
 				
 				GoTo Finish
 			End If
@@ -1093,7 +1093,7 @@ Finish:
 	Sub CopyResources(ByVal res As String)
 		With Main
 			Dim fbd As New FolderBrowserDialog
-			fbd.Description = nosa("copy_res")
+			fbd.Description = LangText("copy_res")
 			fbd.ShowDialog()
 			
 			' A fresh dialog that was cancelled leaves SelectedPath empty.
@@ -1107,7 +1107,7 @@ Finish:
 				' Refuses a destination inside one of the sources, such as copying C:\A into
 				' C:\A\B, and stops the whole batch.
 				If fbd.SelectedPath.ToLower Like s.ToLower & "\*" Then _
-					MsgBox(Nosa("cannot_copy") & vbCrLf & s & " -> " & fbd.SelectedPath, MsgBoxStyle.Exclamation) : GoTo Finish
+					MsgBox(LangText("cannot_copy") & vbCrLf & s & " -> " & fbd.SelectedPath, MsgBoxStyle.Exclamation) : GoTo Finish
 			Next
 			
 			For Each s As String In resArray
@@ -1166,7 +1166,7 @@ Finish:
 			End If
 			
 			Dim fbd As New FolderBrowserDialog
-			fbd.Description = nosa("move_res")
+			fbd.Description = LangText("move_res")
 			fbd.ShowDialog()
 			
 			If fbd.SelectedPath.Length < 1 Then
@@ -1177,7 +1177,7 @@ Finish:
 			
 			For Each s As String In resArray
 				If fbd.SelectedPath.ToLower Like s.ToLower & "\*" Then _
-					MsgBox(Nosa("cannot_move") & vbCr & s & " -> " & fbd.SelectedPath, MsgBoxStyle.Exclamation) : GoTo Finish
+					MsgBox(LangText("cannot_move") & vbCr & s & " -> " & fbd.SelectedPath, MsgBoxStyle.Exclamation) : GoTo Finish
 			Next
 			
 			.tlvTarget.BeginUpdate()
@@ -1194,7 +1194,7 @@ Finish:
 						' Items earlier in the list have already been moved. EndUpdate is called
 						' first because BeginUpdate is already in effect.
 						If fbd.SelectedPath.ToLower = fi.DirectoryName.ToLower Then
-							MsgBox(Nosa("cannot_move2") & vbCr & s & " -> " & fbd.SelectedPath, MsgBoxStyle.Information)
+							MsgBox(LangText("cannot_move2") & vbCr & s & " -> " & fbd.SelectedPath, MsgBoxStyle.Information)
 							.tlvTarget.EndUpdate()
 							GoTo Finish
 						End If
@@ -1203,7 +1203,7 @@ Finish:
 					Else
 						Dim fi As New IO.DirectoryInfo(s)
 						If fbd.SelectedPath.ToLower = fi.Parent.FullName.ToLower Then
-							MsgBox(Nosa("cannot_move2") & vbCr & s & " -> " & fbd.SelectedPath, MsgBoxStyle.Information)
+							MsgBox(LangText("cannot_move2") & vbCr & s & " -> " & fbd.SelectedPath, MsgBoxStyle.Information)
 							.tlvTarget.EndUpdate()
 							GoTo Finish
 						End If
@@ -1259,14 +1259,14 @@ Finish:
 		End If
 		
 		Do
-			Dim myKey As String = InputBox(Nosa("input_key_prompt")).Trim
+			Dim myKey As String = InputBox(LangText("input_key_prompt")).Trim
 			
 			If myKey.Length < 1 Then
 				Exit Sub
 			End If
 			
 			' The wait prompt disables the main form while the key is checked.
-			WaitPrompt(nosa("verifying"), Main, Main.lProgress)
+			WaitPrompt(LangText("verifying"), Main, Main.lProgress)
 			Dim vl As String = General.VerifyLicense(myKey, "WEBO", licCompany, licUser, licenseType, licensedPCs, licExpire)
 			AfterPrompt(Main, Main.lProgress)
 			' Refreshed before the result is read, so the label shows whatever license state the
@@ -1277,19 +1277,19 @@ Finish:
 				' Only a wrong key prompts again. Every other error ends the entry.
 				Select Case vl
 					Case "ERR_KEY"
-						MsgBox(Nosa("error_key"), MsgBoxStyle.Exclamation)
+						MsgBox(LangText("error_key"), MsgBoxStyle.Exclamation)
 					Case "ERR_CONN"
-						MsgBox(Nosa("internet_err"), MsgBoxStyle.Exclamation)
+						MsgBox(LangText("internet_err"), MsgBoxStyle.Exclamation)
 						Exit Do
 					Case "ERR_TIME"
 						' The combined style is YesNoCancel (1 Or 2 = 3), so Yes means the user
 						' chose to buy.
-						If MsgBox(Nosa("lic_expi") & vbCrLf & vbCrLf & Nosa("renew_lic"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
+						If MsgBox(LangText("lic_expi") & vbCrLf & vbCrLf & LangText("renew_lic"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
 							Main.tsmiBuy.PerformClick()
 						End If
 						Exit Sub
 					Case "ERR_PCS"
-						If MsgBox(Nosa("used_up_pcs"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
+						If MsgBox(LangText("used_up_pcs"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
 							Main.tsmiBuy.PerformClick()
 						End If
 						Exit Sub
@@ -1303,7 +1303,7 @@ Finish:
 				My.Settings.u_show_help = My.Settings.u_support & "/" & Convert.ToBase64String(System.Text.Encoding.UTF8.GetBytes(licData))
 				My.Settings.key = myKey
 				My.Settings.Save()
-				MsgBox(nosa("congratulation"), MsgBoxStyle.Information)
+				MsgBox(LangText("congratulation"), MsgBoxStyle.Information)
 				Exit Do
 			End If
 		Loop

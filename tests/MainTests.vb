@@ -80,11 +80,11 @@ Public Class MainTests
 	End Sub
 
 	<Fact>
-	Sub NosaLooksUpTheLowercasedKeyAndFallsBackToTheKey()
+	Sub LangTextLooksUpTheLowercasedKeyAndFallsBackToTheKey()
 		RunSta(Sub()
 				   StartMain()
-				   Assert.Equal("Cancel", Nosa("CANCEL"))
-				   Assert.Equal("No_Such_Key", Nosa("No_Such_Key"))
+				   Assert.Equal("Cancel", LangText("CANCEL"))
+				   Assert.Equal("No_Such_Key", LangText("No_Such_Key"))
 			   End Sub)
 	End Sub
 
