@@ -147,15 +147,14 @@ Public Class Outputter
 				OutputResources()
 				AfterPrompt(Me, lProgress)
 			Case "bSel"
-				Dim ofg As New SaveFileDialog
-				ofg.Filter = LangText("ams_filter")
-				ofg.FileName = "WE_Output_" & Format(Now, "yyyyMMdd")
-				Dim r As Integer = ofg.ShowDialog
-				' 1 is DialogResult.OK and 6 is DialogResult.Yes.
-				If r = 1 OrElse r = 6 Then
-					Me.tbFile.Text = ofg.FileName
+				Dim sfd As New SaveFileDialog
+				sfd.Filter = LangText("ams_filter")
+				sfd.FileName = "WE_Output_" & Format(Now, "yyyyMMdd")
+				Dim r As DialogResult = sfd.ShowDialog
+				If r = DialogResult.OK OrElse r = DialogResult.Yes Then
+					Me.tbFile.Text = sfd.FileName
 				End If
-				ofg.Dispose()
+				sfd.Dispose()
 		End Select
 	End Sub
 
