@@ -900,9 +900,7 @@ Module SelfServices
 				sw.Close()
 			End If
 			
-			' OkCancel Or AbortRetryIgnore is 1 Or 2 = 3, the YesNoCancel style, so Yes is a
-			' possible answer here.
-			If MsgBox(LangText("view_res"), MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
+			If MsgBox(LangText("view_res"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
 				TFile.ExecFileFolder(fPath)
 			End If
 		End With
@@ -1023,8 +1021,8 @@ Module SelfServices
 			
 			' AndAlso binds tighter than OrElse, so only the prompt matching the permanently flag
 			' is shown. Any answer but Yes leaves without touching a file.
-			If permanently AndAlso MsgBox(LangText("del_res"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) <> MsgBoxResult.Yes _
-				OrElse Not permanently AndAlso MsgBox(LangText("rb_res"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) <> MsgBoxResult.Yes Then
+			If permanently AndAlso MsgBox(LangText("del_res"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes _
+				OrElse Not permanently AndAlso MsgBox(LangText("rb_res"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) <> MsgBoxResult.Yes Then
 				
 				GoTo Finish
 			End If
@@ -1282,14 +1280,13 @@ Finish:
 						MsgBox(LangText("internet_err"), MsgBoxStyle.Exclamation)
 						Exit Do
 					Case "ERR_TIME"
-						' The combined style is YesNoCancel (1 Or 2 = 3), so Yes means the user
-						' chose to buy.
-						If MsgBox(LangText("lic_expi") & vbCrLf & vbCrLf & LangText("renew_lic"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
+						' Yes means the user chose to buy.
+						If MsgBox(LangText("lic_expi") & vbCrLf & vbCrLf & LangText("renew_lic"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
 							Main.tsmiBuy.PerformClick()
 						End If
 						Exit Sub
 					Case "ERR_PCS"
-						If MsgBox(LangText("used_up_pcs"), MsgBoxStyle.Question Or MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore) = MsgBoxResult.Yes Then
+						If MsgBox(LangText("used_up_pcs"), MsgBoxStyle.Question Or MsgBoxStyle.YesNoCancel) = MsgBoxResult.Yes Then
 							Main.tsmiBuy.PerformClick()
 						End If
 						Exit Sub
