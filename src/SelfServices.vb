@@ -320,20 +320,17 @@ Module SelfServices
 		With Main
 			If Not HasROMResources(res) Then
 				' Sort descending (.NET 2.0)
-				' Part 1
 				Dim tempdic As New Dictionary(Of Double, String)
 				
 				For Each init As String In res.Split("|")
 					If tempdic.ContainsKey(init.Length) Then
 						For v As Integer = 1 To 10000
-							Dim lenstr As Integer = init.Length
-							
 							' A repeated length gets a fractional key such as 12.1, then 12.2, so
 							' each path keeps its own entry. For lengths 12 and 12 and 9, the
 							' descending comparer yields 12.1, 12, 9. Longer paths come first, and
 							' among equal lengths the later input comes first. Note that v = 10
 							' builds "12.10", which equals 12.1 and is skipped.
-							Dim key As Double = Val(lenstr.ToString & "." & v)
+							Dim key As Double = Val(init.Length & "." & v)
 							If Not tempdic.ContainsKey(key) Then
 								tempdic.Add(key, init)
 								Exit For
@@ -344,7 +341,6 @@ Module SelfServices
 					End If
 				Next
 				
-				' Part 2
 				Dim tempSort As New SortedDictionary(Of Double, String)(tempdic, New DblDescComparer)
 				Dim itemString As String = String.Empty
 				Dim itemX As ListViewItem
@@ -439,60 +435,60 @@ Module SelfServices
 		If Not startPath Like "*Debug" Then
 			On Error Resume Next
 		End If
-		Dim nRoot As String = String.Empty
-		Dim [nExt] As String = String.Empty
+		Dim newRoot As String = String.Empty
+		Dim newExt As String = String.Empty
 		
 		For Each itemEach As ListViewItem In tlv.Items
-			nRoot = IO.Path.GetFileNameWithoutExtension(itemEach.Text)
+			newRoot = IO.Path.GetFileNameWithoutExtension(itemEach.Text)
 			
 			' "*" is replaced by the original name without its extension.
-			nRoot = pattern.Trim.Replace("*", nRoot)
+			newRoot = pattern.Trim.Replace("*", newRoot)
 			' Runs of # are replaced longest first, so "###" is filled as one three-digit number
 			' and not as three single digits. With start 7, the third item (addI = 2) turns
 			' "Photo_###" into "Photo_009". A value wider than the run is never cut: 1234 in "##"
 			' stays "1234".
-			nRoot = nRoot.Replace("#########", Format(start + addI, "000000000"))
-			nRoot = nRoot.Replace("########", Format(start + addI, "00000000"))
-			nRoot = nRoot.Replace("#######", Format(start + addI, "0000000"))
-			nRoot = nRoot.Replace("######", Format(start + addI, "000000"))
-			nRoot = nRoot.Replace("#####", Format(start + addI, "00000"))
-			nRoot = nRoot.Replace("####", Format(start + addI, "0000"))
-			nRoot = nRoot.Replace("###", Format(start + addI, "000"))
-			nRoot = nRoot.Replace("##", Format(start + addI, "00"))
-			nRoot = nRoot.Replace("#", Format(start + addI, "0"))
+			newRoot = newRoot.Replace("#########", Format(start + addI, "000000000"))
+			newRoot = newRoot.Replace("########", Format(start + addI, "00000000"))
+			newRoot = newRoot.Replace("#######", Format(start + addI, "0000000"))
+			newRoot = newRoot.Replace("######", Format(start + addI, "000000"))
+			newRoot = newRoot.Replace("#####", Format(start + addI, "00000"))
+			newRoot = newRoot.Replace("####", Format(start + addI, "0000"))
+			newRoot = newRoot.Replace("###", Format(start + addI, "000"))
+			newRoot = newRoot.Replace("##", Format(start + addI, "00"))
+			newRoot = newRoot.Replace("#", Format(start + addI, "0"))
 			
 			' An extension written in the pattern wins. Without one, the item's own extension is
 			' kept.
-			[nExt] = IO.Path.GetExtension(nRoot)
-			nRoot = IO.Path.GetFileNameWithoutExtension(nRoot)
+			newExt = IO.Path.GetExtension(newRoot)
+			newRoot = IO.Path.GetFileNameWithoutExtension(newRoot)
 			
-			If [nExt].Length < 1 Then _
-				[nExt] = IO.Path.GetExtension(itemEach.Text)
+			If newExt.Length < 1 Then _
+				newExt = IO.Path.GetExtension(itemEach.Text)
 			
 			Select Case caseOpt
 				
 				Case "NO"
 					Exit Select
 				Case "FIRST"
-					nRoot = nRoot.Substring(0, 1).ToUpper & nRoot.Substring(1).ToLower
-					[nExt] = [nExt].ToLower
+					newRoot = newRoot.Substring(0, 1).ToUpper & newRoot.Substring(1).ToLower
+					newExt = newExt.ToLower
 				Case "LOWER_NAME"
-					nRoot = nRoot.ToLower
+					newRoot = newRoot.ToLower
 				Case "LOWER_EXT"
-					[nExt] = [nExt].ToLower
+					newExt = newExt.ToLower
 				Case "LOWER_ALL"
-					nRoot = nRoot.ToLower
-					[nExt] = [nExt].ToLower
+					newRoot = newRoot.ToLower
+					newExt = newExt.ToLower
 				Case "UPPER_NAME"
-					nRoot = nRoot.ToUpper
+					newRoot = newRoot.ToUpper
 				Case "UPPER_EXT"
-					[nExt] = [nExt].ToUpper
+					newExt = newExt.ToUpper
 				Case "UPPER_ALL"
-					nRoot = nRoot.ToUpper
-					[nExt] = [nExt].ToUpper
+					newRoot = newRoot.ToUpper
+					newExt = newExt.ToUpper
 			End Select
 			
-			itemEach.SubItems(1).Text = nRoot & [nExt]
+			itemEach.SubItems(1).Text = newRoot & newExt
 			addI += 1
 		Next
 	End Sub
